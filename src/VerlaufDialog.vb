@@ -1,0 +1,4 @@
+Public Class VerlaufDialog
+    Inherits System.Windows.Forms.Form
+    Friend ListBox1 As ListBox
+End Class
