@@ -238,7 +238,7 @@ Public Class Hauptfenster
                 ' Fehler Lösen - Standarteinstellung
                 If NeuFenster.Bild = "" Then
                     ' A recipe without a stored picture shows grafik\gedeck.jpg.
-                    NeuFenster.PictureBox1.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\grafik\gedeck.jpg")
+                    NeuFenster.PictureBox1.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "grafik", "gedeck.jpg"))
                 ElseIf InStr(NeuFenster.Bild, "Visual Studio 2015") <> 0 Then ' Bei anderem Computer
                     ' A picture path containing "Visual Studio 2015" is rebased: only the file
                     ' name is kept and it is loaded from the fotos folder next to the program.
@@ -259,7 +259,7 @@ Public Class Hauptfenster
                         End If
                     Loop While Stelle <> 0
                     JPG = Mid(NeuText, SLetzt, Len(NeuText))
-                    NeuFenster.PictureBox1.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\fotos\" & JPG)
+                    NeuFenster.PictureBox1.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "fotos", JPG))
                 Else
                     NeuFenster.PictureBox1.Image = Image.FromFile(NeuFenster.Bild)
                 End If
