@@ -254,6 +254,7 @@ Partial Class Rezept
         'VScrollBar1
         '
         Me.VScrollBar1.Enabled = False
+        Me.VScrollBar1.SmallChange = 66
         Me.VScrollBar1.Location = New System.Drawing.Point(555, 410)
         Me.VScrollBar1.Size = New System.Drawing.Size(17, 160)
         Me.VScrollBar1.Name = "VScrollBar1"

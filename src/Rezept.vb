@@ -84,6 +84,8 @@ Public Class Rezept
         If SchrittAnzahl < 99 Then
             SchrittAnzahl += 1
             SchritteAnordnen()
+            ' Ans Ende rollen, damit der neue Schritt und Button2 zu sehen sind.
+            If VScrollBar1.Enabled Then VScrollBar1.Value = VScrollBar1.Maximum - VScrollBar1.LargeChange + 1
             Schritte(SchrittAnzahl).Focus()
         End If
     End Sub
