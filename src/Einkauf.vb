@@ -59,6 +59,7 @@ Public Class Einkauf
                             ' A missing Zutaten key gives 0, so the recipe adds nothing.
                             ZutatenZahl = CInt(Val(Ini.WertLesen("Rezept", "Zutaten", "", 1024)))
                             For J = 1 To ZutatenZahl
+                                Ini.Pfad = Rezept
                                 Dim Anz As String = Ini.WertLesen("Rezept", "ZutatAnzahl" & CStr(J), "", 1024)
                                 ZutatEinheit = Ini.WertLesen("Rezept", "ZutatEinheit" & CStr(J), "", 1024)
                                 Zutat = Ini.WertLesen("Rezept", "Zutat" & CStr(J), "", 1024)
@@ -89,7 +90,6 @@ Public Class Einkauf
                                         End If
                                     Next
                                 End If
-                                Ini.Pfad = Rezept
                                 If Zutat <> "" Then
                                     NeuerEinkaufsposten = ""
                                     Ini.Pfad = My.Application.Info.DirectoryPath & "\data\speiseplaner.ini"
@@ -248,7 +248,7 @@ Public Class Einkauf
         Dim A As Integer
         Dim Zutaten As String
         Dim Anz2 As Integer
-        Dim Zahl3 As Integer
+        Dim Zahl3 As Single
         Dim Gefunden2 As Boolean
         Dim Gefunden3 As Boolean
         ' The Decimal is turned into text with the current culture, which may give a comma, so it
@@ -319,7 +319,7 @@ Public Class Einkauf
                                                     If KommaPos <> 0 Then
                                                         Mid(Anz, KommaPos, 1) = "."
                                                     End If
-                                                    Zahl3 = CInt(Val(Anz))
+                                                    Zahl3 = CSng(Val(Anz))
                                                     Zahl1 = Zahl1 + Zahl3
                                                     TreeView1.Nodes(Y - 1).Nodes(K - 1).Text = ZeichenLöschen(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text, 1, A - 1)
                                                     TreeView1.Nodes(Y - 1).Nodes(K - 1).Text = CStr(Zahl1) & TreeView1.Nodes(Y - 1).Nodes(K - 1).Text
