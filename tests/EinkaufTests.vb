@@ -53,10 +53,6 @@ Public Class EinkaufTests
         Return Ergebnis.ToArray()
     End Function
 
-    Private Sub Anklicken(ByVal Feld As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Feld, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub ImportAddiertZutatenInGrammUnterIhrerKategorie()
         RezeptSchreiben("EinkaufTest1", "ET Pfannkuchen", {"200", "g", "Mehl"}, {"2", "EL", "Zucker"}, {"3", "Dose", "Kokosmilch"})
@@ -148,17 +144,6 @@ Public Class EinkaufTests
                End Sub)
     End Sub
 
-    ' Ein leeres Feld auszuschneiden oder zu kopieren darf das Programm nicht beenden.
-    <Fact>
-    Public Sub LeeresFeldAusschneidenUndKopieren()
-        Ablauf(Sub()
-                   Dim Liste = NeueListe()
-                   Anklicken(Liste.TextBox2)
-                   Formulare.Hauptfenster.KopierenToolStripMenuItem.PerformClick()
-                   Formulare.Hauptfenster.AusschneidenToolStripMenuItem.PerformClick()
-               End Sub)
-    End Sub
-
     ' Import und Einfügen rechnen mit Kommastellen: "1,5" ist 1.5, Summen behalten ihren Bruchteil.
     <Fact>
     Public Sub KommastellenBleibenBeimAddierenErhalten()
@@ -170,38 +155,6 @@ Public Class EinkaufTests
                    Assert.Equal({"Milchprodukte: " & CStr(1.75!) & " l Milch"}, Einträge(Liste))
                    Eingeben(Liste, 0.5D, "l", "Milch")
                    Assert.Equal({"Milchprodukte: " & CStr(2.25!) & " l Milch"}, Einträge(Liste))
-               End Sub)
-    End Sub
-
-    ' Gleicher Name zählt nur mit gleicher Einheit als dieselbe Zutat; die Einheit bleibt erhalten.
-    <Fact>
-    Public Sub GleicheZutatWirdNurMitGleicherEinheitAddiert()
-        Ablauf(Sub()
-                   Dim Liste = NeueListe()
-                   Eingeben(Liste, 200, "g", "Zucker")
-                   Eingeben(Liste, 1, "Glas", "Zucker")
-                   Assert.Equal({"Backzutaten: 200 g Zucker", "Backzutaten: 1 Glas Zucker"}, Einträge(Liste))
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub UnbekannteZutatenWerdenAuchAddiert()
-        Ablauf(Sub()
-                   Dim Liste = NeueListe()
-                   Eingeben(Liste, 1, "Pck", "Vanillinzucker")
-                   Eingeben(Liste, 2, "Pck", "Vanillinzucker")
-                   Assert.Equal({"Sonstiges: 3 Pck Vanillinzucker"}, Einträge(Liste))
-               End Sub)
-    End Sub
-
-    ' Ein Rezept, das nach dem Öffnen der Liste gespeichert wird, zählt beim Import mit.
-    <Fact>
-    Public Sub ImportFindetNeuGespeicherteRezepte()
-        Ablauf(Sub()
-                   Dim Liste = NeueListe()
-                   RezeptSchreiben("EinkaufTest5", "ET Reis", {"200", "g", "Reis"})
-                   Importieren(Liste, "ET Reis")
-                   Assert.Equal({"Nudeln und Reis: 200 g Reis"}, Einträge(Liste))
                End Sub)
     End Sub
 

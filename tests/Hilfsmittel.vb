@@ -104,6 +104,11 @@ Friend Module Hilfsmittel
         End Try
     End Sub
 
+    ''' <summary>Klickt ein Steuerelement an, das keinen PerformClick kennt.</summary>
+    Public Sub Anklicken(ByVal Feld As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Feld, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Lässt die Nachrichtenschleife laufen, bis Bedingung gilt (höchstens 10 s).</summary>
     Public Function Warten(ByVal Bedingung As Func(Of Boolean)) As Boolean
         Dim Ende = Date.Now.AddSeconds(10)

@@ -18,10 +18,6 @@ Public Class RezeptTests
         R.Button1.PerformClick()
     End Sub
 
-    Private Sub Anklicken(ByVal Feld As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Feld, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub NeuÖffnetEinLeeresRezeptMitGedeck()
         Ablauf(Sub()
