@@ -378,7 +378,11 @@ Public Class Hauptfenster
                     PrintDocument1.DocumentName = AktFenster.Text
             End Select
             ppvDialog.Document = PrintDocument1
+            ' Monos Seitenansicht lässt ihren PreviewPrintController am Dokument zurück; danach
+            ' druckte Drucken nichts mehr.
+            Dim Druckart = PrintDocument1.PrintController
             ppvDialog.ShowDialog() ' Einstellungen Anzeigen:
+            PrintDocument1.PrintController = Druckart
         End Using
     End Sub
 
@@ -1169,7 +1173,7 @@ Public Class Hauptfenster
                                 Ganz = Ganz + 1
                                 Fertig(Ganz) = Mid(AktFenster.Label3.Text, 1, SL - SF - 1)
                                 AktFenster.Label3.Text = ZeichenLöschen(AktFenster.Label3.Text, 1, SL - SF)
-                                SF = SF + SL
+                                SF = SL
                             End If
                             If Pos = Len(AktFenster.Speise(Q).Text) Then
                                 Ganz = Ganz + 1

@@ -34,6 +34,8 @@ Public Class Rezept
         PictureBox1.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "grafik", "gedeck.jpg"))
         SchrittAnzahl = 1
         SchritteAnordnen()
+        ' Das Hauptfenster trägt ein geöffnetes Rezept erst nach Show ein; danach zählen Änderungen.
+        BeginInvoke(New MethodInvoker(AddressOf Verlauf.Starten))
     End Sub
 
     Private Sub Rezept_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated

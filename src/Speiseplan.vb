@@ -59,6 +59,11 @@ Public Class Speiseplan
         Label1.Text = "bis " & DateTimePicker1.Value.Date.AddDays(6).ToShortDateString()
     End Sub
 
+    Private Sub Speiseplan_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Das Hauptfenster trägt ein geöffnetes Speiseplan erst nach Show ein; danach zählen Änderungen.
+        BeginInvoke(New MethodInvoker(AddressOf Verlauf.Starten))
+    End Sub
+
     Private Sub Speise_Enter(sender As Object, e As EventArgs)
         SpeiseIndex = Array.IndexOf(Speise, sender)
     End Sub

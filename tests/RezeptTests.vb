@@ -8,6 +8,7 @@ Public Class RezeptTests
         Formulare.FormatDialog.RadioButton1.Checked = True
         Klicken(Formulare.FormatDialog, Formulare.FormatDialog.OK_Button)
         Formulare.Hauptfenster.NeuToolStripMenuItem.PerformClick()
+        Application.DoEvents()
         Return CType(Formulare.Hauptfenster.ActiveMdiChild, Rezept)
     End Function
 
@@ -82,7 +83,11 @@ Public Class RezeptTests
                    Klicken(Formulare.FormatDialog, Formulare.FormatDialog.OK_Button)
                    DateiWählen(Formulare.Hauptfenster.OpenFileDialog1, Datei)
                    Formulare.Hauptfenster.ÖffnenToolStripButton.PerformClick()
+                   Application.DoEvents()
                    Dim O = CType(Formulare.Hauptfenster.ActiveMdiChild, Rezept)
+                   ' Was das Öffnen einträgt, ist keine Änderung, die Rückgängig zurücknimmt.
+                   O.TextBox1.Focus()
+                   Formulare.Hauptfenster.RückgängigToolStripMenuItem.PerformClick()
                    Assert.Equal("Pfannkuchen", O.TextBox1.Text)
                    Assert.Equal("Dünne Pfannkuchen", O.TextBox3.Text)
                    Assert.Equal(4D, O.NumericUpDown2.Value)

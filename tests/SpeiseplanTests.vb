@@ -17,6 +17,7 @@ Public Class SpeiseplanTests
         Formulare.FormatDialog.RadioButton2.Checked = True
         Klicken(Formulare.FormatDialog, Formulare.FormatDialog.OK_Button)
         H.NeuToolStripMenuItem.PerformClick()
+        Application.DoEvents()
         Return H.ActiveMdiChild
     End Function
 
@@ -89,7 +90,8 @@ Public Class SpeiseplanTests
     Public Sub SeitenansichtUndDruckenGebenEineQuerseite()
         Ablauf(Sub()
                    Dim Plan = NeuerPlan()
-                   Plan.Speise(2).Text = "Spaghetti"
+                   ' Drei Zeilen in der Spalte: der Umbruch zählt ab dem vorigen Umbruch.
+                   Plan.Speise(2).Text = "Spaghetti Bolognese mit frischem Salat und Parmesan"
                    Dim Seiten As Integer
                    Antwort(Function()
                                Dim Vorschau = Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault()
@@ -103,6 +105,7 @@ Public Class SpeiseplanTests
                            End Function)
                    H.SeitenansichtToolStripMenuItem.PerformClick()
                    Assert.Equal(1, Seiten)
+                   Assert.False(TypeOf H.PrintDocument1.PrintController Is Printing.PreviewPrintController)
                    Assert.True(H.PrintDocument1.DefaultPageSettings.Landscape)
                    H.PrintDocument1.DefaultPageSettings.Landscape = False
 
@@ -147,9 +150,9 @@ Public Class SpeiseplanTests
         Ablauf(Sub()
                    Dim Plan = NeuerPlan()
                    Plan.Speise(3).Text = "Eis"
+                   Plan.Speise(5).Focus()
                    Plan.Speise(5).Text = "Brei"
                    Plan.Speise(5).Text = "Haferbrei"
-                   Plan.Speise(5).Focus()
                    H.RückgängigToolStripMenuItem.PerformClick()
                    Assert.Equal("Brei", Plan.Speise(5).Text)
                    Assert.Equal("Eis", Plan.Speise(3).Text)
