@@ -33,9 +33,7 @@ Friend Module Hilfsmittel
             IO.Directory.CreateDirectory(IO.Path.Combine(Programmordner(), Ordner))
         Next
         Dim T As New Thread(Sub()
-                                Dim Uhr As New System.Windows.Forms.Timer With {.Interval = 50}
-                                AddHandler Uhr.Tick, AddressOf Antworten_Tick
-                                Uhr.Start()
+                                UhrStellen()
                                 Try
                                     Schritte()
                                 Catch ex As Exception
@@ -73,9 +71,14 @@ Friend Module Hilfsmittel
 
     ''' <summary>Trägt im sichtbaren Dateidialog den Pfad ein und bestätigt ihn.</summary>
     Public Sub DateiWählen(ByVal Dialog As FileDialog, ByVal Pfad As String)
+        Dim Gesehen As Date
         Antwort(Function()
                     Dim Fenster = CType(Feld(Dialog, "form"), Form)
                     If Fenster Is Nothing OrElse Not Fenster.Visible Then Return False
+                    ' Monos Dateidialog legt im Hintergrund Vorschaubilder an; wer ihn schließt,
+                    ' bevor das fertig ist, wartet für immer auf diesen Thread.
+                    If Gesehen = Nothing Then Gesehen = Date.Now
+                    If Date.Now < Gesehen.AddSeconds(1) Then Return False
                     CType(Feld(Dialog, "fileNameComboBox"), ComboBox).Text = Pfad
                     CType(Feld(Dialog, "openSaveButton"), Button).PerformClick()
                     Return True
@@ -87,9 +90,24 @@ Friend Module Hilfsmittel
     End Function
 
     Private Beschäftigt As Boolean
+    Private Uhr As System.Windows.Forms.Timer
+
+    ' Mono ruft einen Timer nicht wieder, solange sein Tick läuft: jeder Tick stellt eine neue Uhr,
+    ' damit auch Dialoge Antwort bekommen, die eine Antwort öffnet.
+    Private Sub UhrStellen()
+        If Uhr IsNot Nothing Then Uhr.Stop()
+        Uhr = New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler Uhr.Tick, AddressOf Antworten_Tick
+        Uhr.Start()
+    End Sub
 
     Private Sub Antworten_Tick(sender As Object, e As EventArgs)
-        If Beschäftigt Then Return
+        UhrStellen()
+        If Beschäftigt Then
+            ' Während eine Antwort läuft, kann nur die Registrierung dazwischen kommen.
+            If Formulare.LoginForm1.Visible Then Formulare.LoginForm1.Cancel.PerformClick()
+            Return
+        End If
         Beschäftigt = True
         Try
             ' Die Registrierung bleibt in Kraft: erscheint ihr Dialog ohne eine Antwort des Tests,
