@@ -73,20 +73,21 @@ Friend Module Hilfsmittel
     Public Sub DateiWählen(ByVal Dialog As FileDialog, ByVal Pfad As String)
         Dim Gesehen As Date
         Antwort(Function()
-                    Dim Fenster = CType(Feld(Dialog, "form"), Form)
+                    Dim Fenster = CType(Feld(GetType(FileDialog), "form", Dialog), Form)
                     If Fenster Is Nothing OrElse Not Fenster.Visible Then Return False
                     ' Monos Dateidialog legt im Hintergrund Vorschaubilder an; wer ihn schließt,
                     ' bevor das fertig ist, wartet für immer auf diesen Thread.
                     If Gesehen = Nothing Then Gesehen = Date.Now
                     If Date.Now < Gesehen.AddSeconds(1) Then Return False
-                    CType(Feld(Dialog, "fileNameComboBox"), ComboBox).Text = Pfad
-                    CType(Feld(Dialog, "openSaveButton"), Button).PerformClick()
+                    CType(Feld(GetType(FileDialog), "fileNameComboBox", Dialog), ComboBox).Text = Pfad
+                    CType(Feld(GetType(FileDialog), "openSaveButton", Dialog), Button).PerformClick()
                     Return True
                 End Function)
     End Sub
 
-    Private Function Feld(ByVal Objekt As Object, ByVal Name As String) As Object
-        Return GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Objekt)
+    ''' <summary>Ein inneres Feld der Dialoge von Mono.</summary>
+    Public Function Feld(ByVal Typ As Type, ByVal Name As String, ByVal Objekt As Object) As Object
+        Return Typ.GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Objekt)
     End Function
 
     Private Beschäftigt As Boolean

@@ -6,11 +6,6 @@ Public Class SpeiseplanTests
         End Get
     End Property
 
-    ' Ein inneres Feld der Dialoge von Mono.
-    Private Function Feld(ByVal Typ As Type, ByVal Name As String, ByVal Objekt As Object) As Object
-        Return Typ.GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Objekt)
-    End Function
-
     ' Datei > Neu > Speiseplan.
     Private Function NeuerPlan() As Speiseplan
         H.Show()
