@@ -61,7 +61,7 @@ Public Class Rezept
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         OpenFileDialog1.Filter = "Bilder|*.jpg;*.jpeg;*.png;*.bmp;*.gif"
         OpenFileDialog1.FileName = ""
-        OpenFileDialog1.InitialDirectory = My.Application.Info.DirectoryPath & "\fotos"
+        OpenFileDialog1.InitialDirectory = IO.Path.Combine(My.Application.Info.DirectoryPath, "fotos")
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Bild = OpenFileDialog1.FileName
             PictureBox1.Image = Image.FromFile(Bild)

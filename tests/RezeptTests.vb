@@ -1,4 +1,4 @@
-Imports System.Drawing.Printing
+﻿Imports System.Drawing.Printing
 
 ''' <summary>Das Rezeptfenster, bedient über das Hauptfenster wie vom Benutzer.</summary>
 Public Class RezeptTests
@@ -51,7 +51,8 @@ Public Class RezeptTests
                    Assert.True(R.VScrollBar1.Enabled)
                    Dim Foto = IO.Path.Combine(Programmordner(), "fotos", "test.png")
                    Using B As New Bitmap(4, 4) : B.Save(Foto) : End Using
-                   DateiWählen(R.OpenFileDialog1, Foto)
+                   ' Wie ein Klick: nur der Dateiname, im Ordner, den der Dialog zeigt.
+                   DateiWählen(R.OpenFileDialog1, "test.png")
                    Anklicken(R.PictureBox1)
                    Assert.Equal(Foto, R.Bild)
                    Assert.Equal(4, R.PictureBox1.Image.Width)
