@@ -11,10 +11,13 @@ Public Class Rezept
     Public Schritte(99) As TextBox
     Public SchrittZahlen(99) As Label
     Public EingabeFeld As Integer = 1
+    ' Die Felder 1 bis 7 von EingabeFeld; ab 8 folgen die Schritte.
+    Dim Felder() As Control
     Dim Verlauf As New Bearbeitungen
 
     Public Sub New()
         InitializeComponent()
+        Felder = {Nothing, TextBox1, TextBox3, ComboBox1, ComboBox2, ComboBox3, TextBox2, TextBox5}
         ' Die 99 Schritte liegen 66 Pixel untereinander in Panel2; nur die ersten SchrittAnzahl
         ' sind sichtbar.
         For N As Integer = 1 To 99
@@ -22,12 +25,15 @@ Public Class Rezept
                 .Font = Label6.Font, .ForeColor = Color.DarkRed, .Visible = False}
             Schritte(N) = New TextBox With {.Location = New Point(46, (N - 1) * 66 + 3), .Size = New Size(470, 60),
                 .Multiline = True, .Visible = False, .TabIndex = 100 + N}
-            AddHandler Schritte(N).Enter, AddressOf Schritt_Enter
+            AddHandler Schritte(N).Enter, AddressOf Feld_Enter
             Panel2.Controls.Add(SchrittZahlen(N))
             Panel2.Controls.Add(Schritte(N))
             Verlauf.Beobachten(Schritte(N))
         Next N
-        Verlauf.Beobachten(TextBox1, TextBox3, ComboBox1, ComboBox2, ComboBox3, TextBox2, TextBox5)
+        For N As Integer = 1 To 7
+            AddHandler Felder(N).Enter, AddressOf Feld_Enter
+            Verlauf.Beobachten(Felder(N))
+        Next N
     End Sub
 
     Private Sub Rezept_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -97,58 +103,19 @@ Public Class Rezept
     End Sub
 
     '************************************ Eingabefelder
-    Private Sub TextBox1_Enter(sender As Object, e As EventArgs) Handles TextBox1.Enter
-        EingabeFeld = 1
-    End Sub
-
-    Private Sub TextBox3_Enter(sender As Object, e As EventArgs) Handles TextBox3.Enter
-        EingabeFeld = 2
-    End Sub
-
-    Private Sub ComboBox1_Enter(sender As Object, e As EventArgs) Handles ComboBox1.Enter
-        EingabeFeld = 3
-    End Sub
-
-    Private Sub ComboBox2_Enter(sender As Object, e As EventArgs) Handles ComboBox2.Enter
-        EingabeFeld = 4
-    End Sub
-
-    Private Sub ComboBox3_Enter(sender As Object, e As EventArgs) Handles ComboBox3.Enter
-        EingabeFeld = 5
-    End Sub
-
-    Private Sub TextBox2_Enter(sender As Object, e As EventArgs) Handles TextBox2.Enter
-        EingabeFeld = 6
-    End Sub
-
-    Private Sub TextBox5_Enter(sender As Object, e As EventArgs) Handles TextBox5.Enter
-        EingabeFeld = 7
-    End Sub
-
-    Private Sub Schritt_Enter(sender As Object, e As EventArgs)
-        EingabeFeld = 7 + Array.IndexOf(Schritte, sender)
+    Private Sub Feld_Enter(sender As Object, e As EventArgs)
+        Dim N As Integer = Array.IndexOf(Felder, sender)
+        If N > 0 Then
+            EingabeFeld = N
+        Else
+            EingabeFeld = 7 + Array.IndexOf(Schritte, sender)
+        End If
     End Sub
 
     ' Das Feld, auf das EingabeFeld zeigt.
     Private Function Feld() As Control
-        Select Case EingabeFeld
-            Case 1
-                Return TextBox1
-            Case 2
-                Return TextBox3
-            Case 3
-                Return ComboBox1
-            Case 4
-                Return ComboBox2
-            Case 5
-                Return ComboBox3
-            Case 6
-                Return TextBox2
-            Case 7
-                Return TextBox5
-            Case Else
-                Return Schritte(EingabeFeld - 7)
-        End Select
+        If EingabeFeld <= 7 Then Return Felder(EingabeFeld)
+        Return Schritte(EingabeFeld - 7)
     End Function
 
     Public Sub Rückgängig()
