@@ -29,11 +29,7 @@ Public Class EinkaufTests
     End Sub
 
     Private Function NeueListe() As Einkauf
-        Formulare.Hauptfenster.Show()
-        Formulare.FormatDialog.RadioButton3.Checked = True
-        Klicken(Formulare.FormatDialog, Formulare.FormatDialog.OK_Button)
-        Formulare.Hauptfenster.NeuesProjekt()
-        Return CType(Formulare.Hauptfenster.ActiveMdiChild, Einkauf)
+        Return NeuesFenster(Formulare.FormatDialog.RadioButton3)
     End Function
 
     Private Sub Eingeben(ByVal Liste As Einkauf, ByVal Anzahl As Decimal, ByVal Einheit As String, ByVal Zutat As String)

@@ -69,6 +69,16 @@ Friend Module Hilfsmittel
                 End Function)
     End Sub
 
+    ''' <summary>Öffnet über Datei > Neu ein Projekt der Art, die Art im FormatDialog wählt.</summary>
+    Public Function NeuesFenster(ByVal Art As RadioButton) As Form
+        Formulare.Hauptfenster.Show()
+        Art.Checked = True
+        Klicken(Formulare.FormatDialog, Formulare.FormatDialog.OK_Button)
+        Formulare.Hauptfenster.NeuToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Return Formulare.Hauptfenster.ActiveMdiChild
+    End Function
+
     ''' <summary>Trägt im sichtbaren Dateidialog den Pfad ein und bestätigt ihn.</summary>
     Public Sub DateiWählen(ByVal Dialog As FileDialog, ByVal Pfad As String)
         Dim Gesehen As Date

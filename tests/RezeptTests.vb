@@ -4,12 +4,7 @@
 Public Class RezeptTests
     ' Öffnet über Datei > Neu > Rezept ein leeres Rezept und gibt es zurück.
     Private Function NeuesRezept() As Rezept
-        Formulare.Hauptfenster.Show()
-        Formulare.FormatDialog.RadioButton1.Checked = True
-        Klicken(Formulare.FormatDialog, Formulare.FormatDialog.OK_Button)
-        Formulare.Hauptfenster.NeuToolStripMenuItem.PerformClick()
-        Application.DoEvents()
-        Return CType(Formulare.Hauptfenster.ActiveMdiChild, Rezept)
+        Return NeuesFenster(Formulare.FormatDialog.RadioButton1)
     End Function
 
     Private Sub Zutat(ByVal R As Rezept, ByVal Anzahl As String, ByVal Einheit As String, ByVal Name As String)
@@ -161,9 +156,7 @@ Public Class RezeptTests
     Public Sub AktivierungMeldetDieFensterartDemHauptfenster()
         Ablauf(Sub()
                    Dim R = NeuesRezept()
-                   Formulare.FormatDialog.RadioButton3.Checked = True
-                   Klicken(Formulare.FormatDialog, Formulare.FormatDialog.OK_Button)
-                   Formulare.Hauptfenster.NeuesProjekt()
+                   NeuesFenster(Formulare.FormatDialog.RadioButton3)
                    Assert.Equal(3, Formulare.Hauptfenster.FensterArt)
                    Assert.False(Formulare.Hauptfenster.RückgängigToolStripMenuItem.Enabled)
                    R.Activate()

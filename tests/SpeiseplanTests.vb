@@ -8,12 +8,7 @@ Public Class SpeiseplanTests
 
     ' Datei > Neu > Speiseplan.
     Private Function NeuerPlan() As Speiseplan
-        H.Show()
-        Formulare.FormatDialog.RadioButton2.Checked = True
-        Klicken(Formulare.FormatDialog, Formulare.FormatDialog.OK_Button)
-        H.NeuToolStripMenuItem.PerformClick()
-        Application.DoEvents()
-        Return H.ActiveMdiChild
+        Return NeuesFenster(Formulare.FormatDialog.RadioButton2)
     End Function
 
     <Fact>
@@ -160,9 +155,7 @@ Public Class SpeiseplanTests
     Public Sub AktivierenMeldetDenPlanDemHauptfenster()
         Ablauf(Sub()
                    Dim Plan = NeuerPlan()
-                   Formulare.FormatDialog.RadioButton3.Checked = True
-                   Klicken(Formulare.FormatDialog, Formulare.FormatDialog.OK_Button)
-                   H.NeuToolStripMenuItem.PerformClick()
+                   NeuesFenster(Formulare.FormatDialog.RadioButton3)
                    Assert.Equal(3, H.FensterArt)
                    Plan.Activate()
                    Assert.True(Warten(Function() H.FensterArt = 2))
