@@ -394,6 +394,11 @@ Public Class Einkauf
         Hauptfenster.WiederholenToolStripMenuItem.Enabled = False
     End Sub
 
+    Private Sub Einkauf_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Once the last window is closed, the main window has nothing to save, print or copy.
+        If Hauptfenster.ActiveMdiChild Is Nothing Then Hauptfenster.FensterArt = 0
+    End Sub
+
     Private Sub ComboBox2_Click(sender As Object, e As EventArgs) Handles ComboBox2.Click
         ' EingabeFeld records the last clicked input: 1 for the unit box, 2 for the name box. It
         ' is Public so other forms can read it.

@@ -1,7 +1,7 @@
 Public Class Hauptfenster
     ''' <summary>
-    ''' Holds the type of the last window created or opened. Save, print, clipboard and undo code
-    ''' cast ActiveMdiChild to this type.
+    ''' Holds the type of the active child window: each child sets it when activated, and it is 0
+    ''' once none is open. Save, print, clipboard and undo code cast ActiveMdiChild to this type.
     ''' </summary>
     Public FensterArt As Integer ' 0=Keins, 1=Rezept, 2=Speiseplan, 3=Einkaufsliste
     Dim Ini As New IniDatei ' Neues Iniprojekt
@@ -485,7 +485,7 @@ Public Class Hauptfenster
                     ' GdiCharSet value is stored in FontHöhe.
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     ' FontArt is reused as the GdiVerticalFont flag: the text "False" gives False,
                     ' anything else gives True.
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
@@ -521,7 +521,7 @@ Public Class Hauptfenster
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
 
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
@@ -576,7 +576,7 @@ Public Class Hauptfenster
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                     ' In replay mode Drucken is False, so headings and lines still move OT but
@@ -607,7 +607,7 @@ Public Class Hauptfenster
                         FontBreite = fontHeight
                         FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                         FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                        FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                        FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                         If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                         DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                         If Drucken Then g.DrawString(AktFenster.Label7.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
@@ -665,7 +665,7 @@ Public Class Hauptfenster
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                     If Drucken Then g.DrawString(AktFenster.Label8.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
@@ -689,7 +689,7 @@ Public Class Hauptfenster
                         FontBreite = fontHeight
                         FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                         FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                        FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                        FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                         If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                         Dim R, Gr, B As Byte
                         R = AktFenster.SchrittZahlen(W).ForeColor.R
@@ -718,7 +718,7 @@ Public Class Hauptfenster
                         FontBreite = fontHeight
                         FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                         FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                        FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                        FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                         If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                         DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                         AktFenster.Label7.Text = ""
@@ -787,7 +787,7 @@ Public Class Hauptfenster
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                     If Drucken Then g.DrawString(AktFenster.Label8.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
@@ -810,7 +810,7 @@ Public Class Hauptfenster
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                     AktFenster.Label7.Text = ""
@@ -879,7 +879,7 @@ Public Class Hauptfenster
                 FontBreite = fontHeight * 2
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 P = "Speiseplan vom " & AktFenster.DateTimePicker1.Value & " " & AktFenster.Label1.Text
@@ -920,7 +920,7 @@ Public Class Hauptfenster
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 ' Subtracting half the label width, scaled by 2.54, centres the text on OL.
@@ -947,7 +947,7 @@ Public Class Hauptfenster
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2
@@ -971,7 +971,7 @@ Public Class Hauptfenster
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
@@ -994,7 +994,7 @@ Public Class Hauptfenster
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
@@ -1018,7 +1018,7 @@ Public Class Hauptfenster
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
@@ -1042,7 +1042,7 @@ Public Class Hauptfenster
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
@@ -1066,7 +1066,7 @@ Public Class Hauptfenster
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
@@ -1089,7 +1089,7 @@ Public Class Hauptfenster
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
@@ -1121,7 +1121,7 @@ Public Class Hauptfenster
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     ' Day names and dates keep the colour they have on the form.
                     DruckFarbe = New SolidBrush(AktFenster.Datumsfelder(Zeile).ForeColor)
@@ -1148,9 +1148,9 @@ Public Class Hauptfenster
 
                 'Speisen:
                 Dim Fertig(4) As String ' Namens Array !!!
-                ' Fertig(1) to Fertig(4) hold the wrapped lines of one dish, and each cell has
-                ' room for four lines Hoch / 4 apart. Wrap state is reset for every field, and
-                ' empty fields print nothing.
+                ' Fertig(1) to Fertig(Ganz) hold the wrapped lines of one dish, and each cell has
+                ' room for four lines Hoch / 4 apart; further lines run on below. Wrap state is
+                ' reset for every field, and empty fields print nothing.
                 For Q As Integer = 1 To 28
                     Ganz = 0
                     SL = 0
@@ -1161,15 +1161,16 @@ Public Class Hauptfenster
                     AktFenster.Label3.Text = ""
 
                     If AktFenster.Speise(Q).Text <> "" Then
+                        ReDim Fertig(Math.Max(4, Len(AktFenster.Speise(Q).Text)))
                         For Pos As Integer = 1 To Len(AktFenster.Speise(Q).Text)
                             AktFenster.Label3.Text = AktFenster.Label3.Text & Mid(AktFenster.Speise(Q).Text, Pos, 1)
                             ' A dish name may break after a space or a hyphen. SL stays the
                             ' position in the full dish text.
                             If Mid(AktFenster.Speise(Q).Text, Pos, 1) = " " Or Mid(AktFenster.Speise(Q).Text, Pos, 1) = "-" Then SL = Pos ' Zeichen
 
-                            ' A line is cut when its measured width reaches the column width less
-                            ' 8 mm.
-                            If AktFenster.Label3.Width / 2.54 >= Breit - 8 Then
+                            ' A line is cut at the last break when its measured width reaches the
+                            ' column width less 8 mm. A word without a break stays whole.
+                            If AktFenster.Label3.Width / 2.54 >= Breit - 8 And SL > SF Then
                                 Ganz = Ganz + 1
                                 Fertig(Ganz) = Mid(AktFenster.Label3.Text, 1, SL - SF - 1)
                                 AktFenster.Label3.Text = ZeichenLöschen(AktFenster.Label3.Text, 1, SL - SF)
@@ -1201,7 +1202,7 @@ Public Class Hauptfenster
                                 FontBreite = fontHeight
                                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                                FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                                 DruckFarbe = New SolidBrush(AktFenster.Speise(Q).ForeColor)
                                 ' Field Q goes to column ((Q - 1) Mod 4) + 2 and day row Int((Q -
@@ -1242,7 +1243,7 @@ Public Class Hauptfenster
                     FontBreite = fontHeight / 2.54
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                    FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
 
                     DruckFarbe = New SolidBrush(System.Drawing.Color.Blue)
@@ -1275,7 +1276,7 @@ Public Class Hauptfenster
                         FontBreite = fontHeight / 2.54
                         FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                         FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
-                        FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - GF - 16)
+                        FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                         If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
 
                         DruckFarbe = New SolidBrush(System.Drawing.Color.Black)
@@ -1392,7 +1393,7 @@ Public Class Hauptfenster
 
     ''' <summary>
     ''' Copies the field named by EingabeFeld to the clipboard and empties it. Clipboard.SetText
-    ''' rejects an empty string, so cutting an empty field throws.
+    ''' rejects an empty string, so an empty field leaves the clipboard as it is.
     ''' </summary>
     Public Sub ProjektAusschneiden()
         Select Case FensterArt
@@ -1402,45 +1403,45 @@ Public Class Hauptfenster
                 ' Eingabefeld Prüfen:
                 Select Case AktFenster.EingabeFeld
                     Case 1 'Überschrift
-                        Clipboard.SetText(AktFenster.TextBox1.Text)
+                        If AktFenster.TextBox1.Text <> "" Then Clipboard.SetText(AktFenster.TextBox1.Text)
                         AktFenster.TextBox1.Text = ""
                     Case 2 'Beschreibung
-                        Clipboard.SetText(AktFenster.TextBox3.Text)
+                        If AktFenster.TextBox3.Text <> "" Then Clipboard.SetText(AktFenster.TextBox3.Text)
                         AktFenster.TextBox3.Text = ""
                     Case 3 'Anzahl
-                        Clipboard.SetText(AktFenster.ComboBox1.Text)
+                        If AktFenster.ComboBox1.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox1.Text)
                         AktFenster.ComboBox1.Text = ""
                     Case 4 'Eigenschaft 1
-                        Clipboard.SetText(AktFenster.ComboBox2.Text)
+                        If AktFenster.ComboBox2.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox2.Text)
                         AktFenster.ComboBox2.Text = ""
                     Case 5 'Einheit
-                        Clipboard.SetText(AktFenster.ComboBox3.Text)
+                        If AktFenster.ComboBox3.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox3.Text)
                         AktFenster.ComboBox3.Text = ""
                     Case 6 'Zutat
-                        Clipboard.SetText(AktFenster.TextBox2.Text)
+                        If AktFenster.TextBox2.Text <> "" Then Clipboard.SetText(AktFenster.TextBox2.Text)
                         AktFenster.TextBox2.Text = ""
                     Case 7 ' Tipp
-                        Clipboard.SetText(AktFenster.TextBox5.Text)
+                        If AktFenster.TextBox5.Text <> "" Then Clipboard.SetText(AktFenster.TextBox5.Text)
                         AktFenster.TextBox5.Text = ""
                     ' EingabeFeld 8 to 106 address steps 1 to 99 as Schritte(EingabeFeld - 7).
                     Case 8 To 106 ' Schritt
-                        Clipboard.SetText(AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text)
+                        If AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text <> "" Then Clipboard.SetText(AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text)
                         AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text = ""
                 End Select
             Case 2
                 ' The plan keeps its focused field in SpeiseIndex, not in EingabeFeld.
                 Dim AktFenster As Speiseplan = ActiveMdiChild
                 ' Eingabefeld Prüfen:
-                Clipboard.SetText(AktFenster.Speise(AktFenster.SpeiseIndex).Text)
+                If AktFenster.Speise(AktFenster.SpeiseIndex).Text <> "" Then Clipboard.SetText(AktFenster.Speise(AktFenster.SpeiseIndex).Text)
                 AktFenster.Speise(AktFenster.SpeiseIndex).Text = ""
             Case 3
                 Dim AktFenster As Einkauf = ActiveMdiChild
                 Select Case AktFenster.EingabeFeld
                     Case 1
-                        Clipboard.SetText(AktFenster.ComboBox2.Text)
+                        If AktFenster.ComboBox2.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox2.Text)
                         AktFenster.ComboBox2.Text = ""
                     Case 2
-                        Clipboard.SetText(AktFenster.TextBox2.Text)
+                        If AktFenster.TextBox2.Text <> "" Then Clipboard.SetText(AktFenster.TextBox2.Text)
                         AktFenster.TextBox2.Text = ""
                 End Select
         End Select
@@ -1460,23 +1461,23 @@ Public Class Hauptfenster
                 Dim AktFenster As Rezept = ActiveMdiChild
 
                 ' Eingabefeld Prüfen:
-                If AktFenster.EingabeFeld = 1 Then Clipboard.SetText(AktFenster.TextBox1.Text) 'Überschrift
-                If AktFenster.EingabeFeld = 2 Then Clipboard.SetText(AktFenster.TextBox3.Text) 'Beschreibung
-                If AktFenster.EingabeFeld = 3 Then Clipboard.SetText(AktFenster.ComboBox1.Text) ' Anzahl
-                If AktFenster.EingabeFeld = 4 Then Clipboard.SetText(AktFenster.ComboBox2.Text) ' Eigenschaft 1
-                If AktFenster.EingabeFeld = 5 Then Clipboard.SetText(AktFenster.ComboBox3.Text) ' Einheit
-                If AktFenster.EingabeFeld = 6 Then Clipboard.SetText(AktFenster.TextBox2.Text) 'Zutat
-                If AktFenster.EingabeFeld = 7 Then Clipboard.SetText(AktFenster.TextBox5.Text) ' Tipp
-                If AktFenster.EingabeFeld >= 8 And AktFenster.EingabeFeld <= 106 Then Clipboard.SetText(AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text) ' Schritt
+                If AktFenster.EingabeFeld = 1 AndAlso AktFenster.TextBox1.Text <> "" Then Clipboard.SetText(AktFenster.TextBox1.Text) 'Überschrift
+                If AktFenster.EingabeFeld = 2 AndAlso AktFenster.TextBox3.Text <> "" Then Clipboard.SetText(AktFenster.TextBox3.Text) 'Beschreibung
+                If AktFenster.EingabeFeld = 3 AndAlso AktFenster.ComboBox1.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox1.Text) ' Anzahl
+                If AktFenster.EingabeFeld = 4 AndAlso AktFenster.ComboBox2.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox2.Text) ' Eigenschaft 1
+                If AktFenster.EingabeFeld = 5 AndAlso AktFenster.ComboBox3.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox3.Text) ' Einheit
+                If AktFenster.EingabeFeld = 6 AndAlso AktFenster.TextBox2.Text <> "" Then Clipboard.SetText(AktFenster.TextBox2.Text) 'Zutat
+                If AktFenster.EingabeFeld = 7 AndAlso AktFenster.TextBox5.Text <> "" Then Clipboard.SetText(AktFenster.TextBox5.Text) ' Tipp
+                If AktFenster.EingabeFeld >= 8 And AktFenster.EingabeFeld <= 106 AndAlso AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text <> "" Then Clipboard.SetText(AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text) ' Schritt
             Case 2
                 Dim AktFenster As Speiseplan = ActiveMdiChild
 
                 ' Eingabefeld Prüfen:
-                Clipboard.SetText(AktFenster.Speise(AktFenster.SpeiseIndex).Text)
+                If AktFenster.Speise(AktFenster.SpeiseIndex).Text <> "" Then Clipboard.SetText(AktFenster.Speise(AktFenster.SpeiseIndex).Text)
             Case 3
                 Dim AktFenster As Einkauf = ActiveMdiChild
-                If AktFenster.EingabeFeld = 1 Then Clipboard.SetText(AktFenster.ComboBox2.Text) 'Einheit
-                If AktFenster.EingabeFeld = 2 Then Clipboard.SetText(AktFenster.TextBox2.Text) 'Zutat
+                If AktFenster.EingabeFeld = 1 AndAlso AktFenster.ComboBox2.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox2.Text) 'Einheit
+                If AktFenster.EingabeFeld = 2 AndAlso AktFenster.TextBox2.Text <> "" Then Clipboard.SetText(AktFenster.TextBox2.Text) 'Zutat
         End Select
 
     End Sub

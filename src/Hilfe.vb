@@ -47,6 +47,7 @@ Public Class Hilfe
       If Zählen = True Then
          ' Slot 0 of Verlauf stays unused; entries start at 1.
          Verlaufszahl += 1
+         If Verlaufszahl > UBound(Verlauf) Then ReDim Preserve Verlauf(Verlaufszahl)
          Verlauf(Verlaufszahl) = Thema
       End If
       Ini.Pfad = My.Application.Info.DirectoryPath & "\data\" & HilfeDatei
@@ -89,7 +90,7 @@ Public Class Hilfe
 
    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
       VerlaufDialog.ListBox1.Items.Clear()
-      For p = 1 To 99
+      For p = 1 To UBound(Verlauf)
          If Verlauf(p) <> "" Then
             VerlaufDialog.ListBox1.Items.Add(Verlauf(p))
          Else

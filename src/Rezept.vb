@@ -51,6 +51,11 @@ Public Class Rezept
         Hauptfenster.WiederholenToolStripMenuItem.Enabled = True
     End Sub
 
+    Private Sub Rezept_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Nach dem letzten Fenster hat das Hauptfenster nichts mehr zu speichern, drucken oder kopieren.
+        If Hauptfenster.ActiveMdiChild Is Nothing Then Hauptfenster.FensterArt = 0
+    End Sub
+
     ' Zeigt die Schritte 1 bis SchrittAnzahl, setzt Button2 darunter und die Bildlaufleiste.
     Private Sub SchritteAnordnen()
         For N As Integer = 1 To SchrittAnzahl

@@ -75,6 +75,11 @@ Public Class Speiseplan
         Hauptfenster.WiederholenToolStripMenuItem.Enabled = True
     End Sub
 
+    Private Sub Speiseplan_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Nach dem letzten Fenster hat das Hauptfenster nichts mehr zu speichern, drucken oder kopieren.
+        If Hauptfenster.ActiveMdiChild Is Nothing Then Hauptfenster.FensterArt = 0
+    End Sub
+
     Public Sub Rückgängig()
         Verlauf.Rückgängig(Speise(SpeiseIndex))
     End Sub

@@ -135,6 +135,20 @@ Public Class HilfeTests
     End Sub
 
     <Fact>
+    Public Sub HundertThemenOhneZurück()
+        Ablauf(Sub()
+                   Dim H = Formulare.Hilfe
+                   H.Show()
+                   For I = 1 To 100
+                       H.Button1.PerformClick()
+                   Next
+                   H.ListBox1.SelectedItem = "Rezept"
+                   H.Button3.PerformClick()
+                   Assert.Equal(Seite("Index", 1), H.TextBox1.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub VerlaufListetDieBesuchtenThemenUndÖffnetDasGewählte()
         Dim Besucht As String() = Nothing
         Ablauf(Sub()

@@ -164,6 +164,14 @@ Public Class RezeptTests
                    Assert.Equal(1, Formulare.Hauptfenster.FensterArt)
                    Assert.True(Formulare.Hauptfenster.RückgängigToolStripMenuItem.Enabled)
                    Assert.True(Formulare.Hauptfenster.WiederholenToolStripMenuItem.Enabled)
+                   ' Ohne offenes Fenster tun Speichern, Kopieren und Rückgängig nichts.
+                   For Each F In Formulare.Hauptfenster.MdiChildren
+                       F.Close()
+                   Next
+                   Formulare.Hauptfenster.SpeichernToolStripMenuItem.PerformClick()
+                   Formulare.Hauptfenster.KopierenToolStripMenuItem.PerformClick()
+                   Formulare.Hauptfenster.RückgängigToolStripMenuItem.PerformClick()
+                   Assert.Equal(0, Formulare.Hauptfenster.FensterArt)
                End Sub)
     End Sub
 End Class

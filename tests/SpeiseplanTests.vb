@@ -82,6 +82,9 @@ Public Class SpeiseplanTests
                    Dim Plan = NeuerPlan()
                    ' Drei Zeilen in der Spalte: der Umbruch zählt ab dem vorigen Umbruch.
                    Plan.Speise(2).Text = "Spaghetti Bolognese mit frischem Salat und Parmesan"
+                   ' Ein Wort breiter als die Spalte, und mehr als vier Zeilen.
+                   Plan.Speise(3).Text = "Rindfleischsuppentopf"
+                   Plan.Speise(4).Text = "Kartoffelsuppe mit Würstchen und Brot, danach Apfelkuchen mit Sahne und ein Glas Milch zum Nachtisch"
                    Dim Seiten As Integer
                    Antwort(Function()
                                Dim Vorschau = Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault()
@@ -129,6 +132,9 @@ Public Class SpeiseplanTests
                    Assert.Equal(7, Plan.Speise(7).SelectionLength)
                    H.AusschneidenToolStripMenuItem.PerformClick()
                    Assert.Equal("", Plan.Speise(7).Text)
+                   ' Ein leeres Feld lässt die Zwischenablage, wie sie ist.
+                   H.KopierenToolStripMenuItem.PerformClick()
+                   H.AusschneidenToolStripMenuItem.PerformClick()
                    Plan.Speise(20).Focus()
                    H.EinfügenToolStripMenuItem.PerformClick()
                    Assert.Equal("Gulasch", Plan.Speise(20).Text)
