@@ -1392,8 +1392,15 @@ Public Class Hauptfenster
     End Sub
 
     ''' <summary>
-    ''' Copies the field named by EingabeFeld to the clipboard and empties it. Clipboard.SetText
-    ''' rejects an empty string, so an empty field leaves the clipboard as it is.
+    ''' Puts Text on the clipboard. Clipboard.SetText rejects an empty string, so an empty field
+    ''' leaves the clipboard as it is.
+    ''' </summary>
+    Private Sub InZwischenablage(ByVal Text As String)
+        If Text <> "" Then Clipboard.SetText(Text)
+    End Sub
+
+    ''' <summary>
+    ''' Copies the field named by EingabeFeld to the clipboard and empties it.
     ''' </summary>
     Public Sub ProjektAusschneiden()
         Select Case FensterArt
@@ -1403,45 +1410,45 @@ Public Class Hauptfenster
                 ' Eingabefeld Prüfen:
                 Select Case AktFenster.EingabeFeld
                     Case 1 'Überschrift
-                        If AktFenster.TextBox1.Text <> "" Then Clipboard.SetText(AktFenster.TextBox1.Text)
+                        InZwischenablage(AktFenster.TextBox1.Text)
                         AktFenster.TextBox1.Text = ""
                     Case 2 'Beschreibung
-                        If AktFenster.TextBox3.Text <> "" Then Clipboard.SetText(AktFenster.TextBox3.Text)
+                        InZwischenablage(AktFenster.TextBox3.Text)
                         AktFenster.TextBox3.Text = ""
                     Case 3 'Anzahl
-                        If AktFenster.ComboBox1.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox1.Text)
+                        InZwischenablage(AktFenster.ComboBox1.Text)
                         AktFenster.ComboBox1.Text = ""
                     Case 4 'Eigenschaft 1
-                        If AktFenster.ComboBox2.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox2.Text)
+                        InZwischenablage(AktFenster.ComboBox2.Text)
                         AktFenster.ComboBox2.Text = ""
                     Case 5 'Einheit
-                        If AktFenster.ComboBox3.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox3.Text)
+                        InZwischenablage(AktFenster.ComboBox3.Text)
                         AktFenster.ComboBox3.Text = ""
                     Case 6 'Zutat
-                        If AktFenster.TextBox2.Text <> "" Then Clipboard.SetText(AktFenster.TextBox2.Text)
+                        InZwischenablage(AktFenster.TextBox2.Text)
                         AktFenster.TextBox2.Text = ""
                     Case 7 ' Tipp
-                        If AktFenster.TextBox5.Text <> "" Then Clipboard.SetText(AktFenster.TextBox5.Text)
+                        InZwischenablage(AktFenster.TextBox5.Text)
                         AktFenster.TextBox5.Text = ""
                     ' EingabeFeld 8 to 106 address steps 1 to 99 as Schritte(EingabeFeld - 7).
                     Case 8 To 106 ' Schritt
-                        If AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text <> "" Then Clipboard.SetText(AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text)
+                        InZwischenablage(AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text)
                         AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text = ""
                 End Select
             Case 2
                 ' The plan keeps its focused field in SpeiseIndex, not in EingabeFeld.
                 Dim AktFenster As Speiseplan = ActiveMdiChild
                 ' Eingabefeld Prüfen:
-                If AktFenster.Speise(AktFenster.SpeiseIndex).Text <> "" Then Clipboard.SetText(AktFenster.Speise(AktFenster.SpeiseIndex).Text)
+                InZwischenablage(AktFenster.Speise(AktFenster.SpeiseIndex).Text)
                 AktFenster.Speise(AktFenster.SpeiseIndex).Text = ""
             Case 3
                 Dim AktFenster As Einkauf = ActiveMdiChild
                 Select Case AktFenster.EingabeFeld
                     Case 1
-                        If AktFenster.ComboBox2.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox2.Text)
+                        InZwischenablage(AktFenster.ComboBox2.Text)
                         AktFenster.ComboBox2.Text = ""
                     Case 2
-                        If AktFenster.TextBox2.Text <> "" Then Clipboard.SetText(AktFenster.TextBox2.Text)
+                        InZwischenablage(AktFenster.TextBox2.Text)
                         AktFenster.TextBox2.Text = ""
                 End Select
         End Select
@@ -1461,23 +1468,23 @@ Public Class Hauptfenster
                 Dim AktFenster As Rezept = ActiveMdiChild
 
                 ' Eingabefeld Prüfen:
-                If AktFenster.EingabeFeld = 1 AndAlso AktFenster.TextBox1.Text <> "" Then Clipboard.SetText(AktFenster.TextBox1.Text) 'Überschrift
-                If AktFenster.EingabeFeld = 2 AndAlso AktFenster.TextBox3.Text <> "" Then Clipboard.SetText(AktFenster.TextBox3.Text) 'Beschreibung
-                If AktFenster.EingabeFeld = 3 AndAlso AktFenster.ComboBox1.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox1.Text) ' Anzahl
-                If AktFenster.EingabeFeld = 4 AndAlso AktFenster.ComboBox2.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox2.Text) ' Eigenschaft 1
-                If AktFenster.EingabeFeld = 5 AndAlso AktFenster.ComboBox3.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox3.Text) ' Einheit
-                If AktFenster.EingabeFeld = 6 AndAlso AktFenster.TextBox2.Text <> "" Then Clipboard.SetText(AktFenster.TextBox2.Text) 'Zutat
-                If AktFenster.EingabeFeld = 7 AndAlso AktFenster.TextBox5.Text <> "" Then Clipboard.SetText(AktFenster.TextBox5.Text) ' Tipp
-                If AktFenster.EingabeFeld >= 8 And AktFenster.EingabeFeld <= 106 AndAlso AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text <> "" Then Clipboard.SetText(AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text) ' Schritt
+                If AktFenster.EingabeFeld = 1 Then InZwischenablage(AktFenster.TextBox1.Text) 'Überschrift
+                If AktFenster.EingabeFeld = 2 Then InZwischenablage(AktFenster.TextBox3.Text) 'Beschreibung
+                If AktFenster.EingabeFeld = 3 Then InZwischenablage(AktFenster.ComboBox1.Text) ' Anzahl
+                If AktFenster.EingabeFeld = 4 Then InZwischenablage(AktFenster.ComboBox2.Text) ' Eigenschaft 1
+                If AktFenster.EingabeFeld = 5 Then InZwischenablage(AktFenster.ComboBox3.Text) ' Einheit
+                If AktFenster.EingabeFeld = 6 Then InZwischenablage(AktFenster.TextBox2.Text) 'Zutat
+                If AktFenster.EingabeFeld = 7 Then InZwischenablage(AktFenster.TextBox5.Text) ' Tipp
+                If AktFenster.EingabeFeld >= 8 And AktFenster.EingabeFeld <= 106 Then InZwischenablage(AktFenster.Schritte(AktFenster.EingabeFeld - 7).Text) ' Schritt
             Case 2
                 Dim AktFenster As Speiseplan = ActiveMdiChild
 
                 ' Eingabefeld Prüfen:
-                If AktFenster.Speise(AktFenster.SpeiseIndex).Text <> "" Then Clipboard.SetText(AktFenster.Speise(AktFenster.SpeiseIndex).Text)
+                InZwischenablage(AktFenster.Speise(AktFenster.SpeiseIndex).Text)
             Case 3
                 Dim AktFenster As Einkauf = ActiveMdiChild
-                If AktFenster.EingabeFeld = 1 AndAlso AktFenster.ComboBox2.Text <> "" Then Clipboard.SetText(AktFenster.ComboBox2.Text) 'Einheit
-                If AktFenster.EingabeFeld = 2 AndAlso AktFenster.TextBox2.Text <> "" Then Clipboard.SetText(AktFenster.TextBox2.Text) 'Zutat
+                If AktFenster.EingabeFeld = 1 Then InZwischenablage(AktFenster.ComboBox2.Text) 'Einheit
+                If AktFenster.EingabeFeld = 2 Then InZwischenablage(AktFenster.TextBox2.Text) 'Zutat
         End Select
 
     End Sub
