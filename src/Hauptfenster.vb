@@ -75,7 +75,7 @@ Public Class Hauptfenster
 
     End Sub
     'Neu!
-    Private Sub Hauprfenster_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Hauptfenster_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Ini.Pfad = My.Application.Info.DirectoryPath & "\data\Einstellungen.ini" 'Ini-Öffnen für Standarteinstellungen
         ' A missing value gives 0, so the check runs on the first timer tick.
         RegZeit = Val(Ini.WertLesen("Einstellungen", "RegZeit", "", 1024)) ' Auslesen: Regzeit
