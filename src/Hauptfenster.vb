@@ -1302,11 +1302,8 @@ Public Class Hauptfenster
     End Sub
 
     Public Sub ProjektDrucken()
-        Dim Trend As Integer
-
-        Trend = PrintDialog1.ShowDialog()
-        ' 1 is DialogResult.OK. Shopping lists (3) are not printed from here.
-        If Trend = 1 Then
+        ' Shopping lists (3) are not printed from here.
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
             Select Case FensterArt
                 Case 1
                     DruckBlock = 0
