@@ -397,7 +397,6 @@ Public Class Hauptfenster
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim g As Graphics = e.Graphics
-        Dim Aford As New Pen(Color.Black, 1)
         Dim Linie As New Pen(Color.Black, 2)
         Dim fontHeight As Single
         Dim FontTeil As String
