@@ -417,7 +417,7 @@ Public Class Hauptfenster
         Dim OL As Integer
         Dim OT As Integer
         Dim VTop As Integer
-        Dim GF As Integer
+        Dim KommaPos As Integer
         Dim Ganz As Integer
         Dim SL As Integer
         Dim SF As Integer
@@ -475,8 +475,8 @@ Public Class Hauptfenster
                     Ganz = InStr(FontTeil, "]")
                     FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                    GF = InStr(FontVoll, ",")
-                    If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                    KommaPos = InStr(FontVoll, ",")
+                    If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     ' The printed size is taken from the control's height, not from the parsed
                     ' Size. For the heading the text box height is divided by 1.27.
                     FontBreite = fontHeight / 1.27
@@ -515,8 +515,8 @@ Public Class Hauptfenster
                     Ganz = InStr(FontTeil, "]")
                     FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                    GF = InStr(FontVoll, ",")
-                    If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                    KommaPos = InStr(FontVoll, ",")
+                    If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -570,8 +570,8 @@ Public Class Hauptfenster
                     Ganz = InStr(FontTeil, "]")
                     FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                    GF = InStr(FontVoll, ",")
-                    If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                    KommaPos = InStr(FontVoll, ",")
+                    If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -601,8 +601,8 @@ Public Class Hauptfenster
                         Ganz = InStr(FontTeil, "]")
                         FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                         FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                        GF = InStr(FontVoll, ",")
-                        If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                        KommaPos = InStr(FontVoll, ",")
+                        If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                         FontBreite = fontHeight
                         FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                         FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -659,8 +659,8 @@ Public Class Hauptfenster
                     Ganz = InStr(FontTeil, "]")
                     FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                    GF = InStr(FontVoll, ",")
-                    If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                    KommaPos = InStr(FontVoll, ",")
+                    If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -683,8 +683,8 @@ Public Class Hauptfenster
                         Ganz = InStr(FontTeil, "]")
                         FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                         FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                        GF = InStr(FontVoll, ",")
-                        If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                        KommaPos = InStr(FontVoll, ",")
+                        If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                         FontBreite = fontHeight
                         FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                         FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -712,8 +712,8 @@ Public Class Hauptfenster
                         Ganz = InStr(FontTeil, "]")
                         FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                         FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                        GF = InStr(FontVoll, ",")
-                        If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                        KommaPos = InStr(FontVoll, ",")
+                        If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                         FontBreite = fontHeight
                         FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                         FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -781,8 +781,8 @@ Public Class Hauptfenster
                     Ganz = InStr(FontTeil, "]")
                     FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                    GF = InStr(FontVoll, ",")
-                    If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                    KommaPos = InStr(FontVoll, ",")
+                    If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -804,8 +804,8 @@ Public Class Hauptfenster
                     Ganz = InStr(FontTeil, "]")
                     FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                    GF = InStr(FontVoll, ",")
-                    If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                    KommaPos = InStr(FontVoll, ",")
+                    If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -872,8 +872,8 @@ Public Class Hauptfenster
                 Ganz = InStr(FontTeil, "]")
                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                GF = InStr(FontVoll, ",")
-                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                KommaPos = InStr(FontVoll, ",")
+                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 ' The plan heading is printed at twice Label1's height.
                 FontBreite = fontHeight * 2
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
@@ -914,8 +914,8 @@ Public Class Hauptfenster
                 Ganz = InStr(FontTeil, "]")
                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                GF = InStr(FontVoll, ",")
-                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                KommaPos = InStr(FontVoll, ",")
+                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -941,8 +941,8 @@ Public Class Hauptfenster
                 Ganz = InStr(FontTeil, "]")
                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                GF = InStr(FontVoll, ",")
-                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                KommaPos = InStr(FontVoll, ",")
+                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -965,8 +965,8 @@ Public Class Hauptfenster
                 Ganz = InStr(FontTeil, "]")
                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                GF = InStr(FontVoll, ",")
-                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                KommaPos = InStr(FontVoll, ",")
+                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -988,8 +988,8 @@ Public Class Hauptfenster
                 Ganz = InStr(FontTeil, "]")
                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                GF = InStr(FontVoll, ",")
-                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                KommaPos = InStr(FontVoll, ",")
+                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -1012,8 +1012,8 @@ Public Class Hauptfenster
                 Ganz = InStr(FontTeil, "]")
                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                GF = InStr(FontVoll, ",")
-                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                KommaPos = InStr(FontVoll, ",")
+                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -1036,8 +1036,8 @@ Public Class Hauptfenster
                 Ganz = InStr(FontTeil, "]")
                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                GF = InStr(FontVoll, ",")
-                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                KommaPos = InStr(FontVoll, ",")
+                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -1060,8 +1060,8 @@ Public Class Hauptfenster
                 Ganz = InStr(FontTeil, "]")
                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                GF = InStr(FontVoll, ",")
-                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                KommaPos = InStr(FontVoll, ",")
+                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -1083,8 +1083,8 @@ Public Class Hauptfenster
                 Ganz = InStr(FontTeil, "]")
                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                GF = InStr(FontVoll, ",")
-                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                KommaPos = InStr(FontVoll, ",")
+                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 FontBreite = fontHeight
                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -1115,8 +1115,8 @@ Public Class Hauptfenster
                     Ganz = InStr(FontTeil, "]")
                     FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                    GF = InStr(FontVoll, ",")
-                    If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                    KommaPos = InStr(FontVoll, ",")
+                    If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     FontBreite = fontHeight
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                     FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -1196,8 +1196,8 @@ Public Class Hauptfenster
                                 Ganz = InStr(FontTeil, "]")
                                 FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                                GF = InStr(FontVoll, ",")
-                                If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                                KommaPos = InStr(FontVoll, ",")
+                                If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                                 FontBreite = fontHeight
                                 FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                                 FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
@@ -1236,8 +1236,8 @@ Public Class Hauptfenster
                     Ganz = InStr(FontTeil, "]")
                     FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                    GF = InStr(FontVoll, ",")
-                    If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                    KommaPos = InStr(FontVoll, ",")
+                    If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     ' Font size here is the label height divided by 2.54.
                     FontBreite = fontHeight / 2.54
                     FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
@@ -1270,8 +1270,8 @@ Public Class Hauptfenster
                         Ganz = InStr(FontTeil, "]")
                         FontÜbergabe = Mid(FontTeil, FontName + 5, FontGröße - FontName - 7)
                         FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
-                        GF = InStr(FontVoll, ",")
-                        If GF <> 0 Then Mid(FontVoll, GF, 1) = "."
+                        KommaPos = InStr(FontVoll, ",")
+                        If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                         FontBreite = fontHeight / 2.54
                         FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
                         FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
