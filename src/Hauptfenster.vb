@@ -405,12 +405,12 @@ Public Class Hauptfenster
         Dim FontGrößeEnde As Integer
         Dim FontÜbergabe As String
         Dim FontVoll As String
-        Dim FontWert As Integer
+        Dim FontEinheit As Integer
         Dim FontArt As Integer
         Dim FontArtEnde As Integer
         Dim FontArtÜbergabe As String
-        Dim FontBreite As Single
-        Dim FontHöhe As Integer
+        Dim FontDruckGröße As Single
+        Dim FontZeichensatz As Integer
         Dim DruckFarbe As Brush
         Dim FWidth, FHeight As Single
         Dim Rechteck As Rectangle
@@ -479,19 +479,19 @@ Public Class Hauptfenster
                     If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     ' The printed size is taken from the control's height, not from the parsed
                     ' Size. For the heading the text box height is divided by 1.27.
-                    FontBreite = fontHeight / 1.27
+                    FontDruckGröße = fontHeight / 1.27
                     ' The Units value becomes the GraphicsUnit of the printed font, and the
-                    ' GdiCharSet value is stored in FontHöhe.
-                    FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                    FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                    ' GdiCharSet value its character set.
+                    FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                    FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                     FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     ' FontArt is reused as the GdiVerticalFont flag: the text "False" gives False,
                     ' anything else gives True.
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
 
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
-                    g.DrawString(AktFenster.TextBox1.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
-                    OT = OT + FontBreite - 16
+                    g.DrawString(AktFenster.TextBox1.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
+                    OT = OT + FontDruckGröße - 16
 
 
                     ' Rezeptbild:
@@ -517,9 +517,9 @@ Public Class Hauptfenster
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                     KommaPos = InStr(FontVoll, ",")
                     If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                    FontBreite = fontHeight
-                    FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                    FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                    FontDruckGröße = fontHeight
+                    FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                    FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                     FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
 
@@ -541,9 +541,9 @@ Public Class Hauptfenster
                         ' a space earlier in the line.
                         If AktFenster.Label7.Left + AktFenster.Label7.Width > 692 Or Q = Len(AktFenster.TextBox3.Text) Then
                             If Q <> Len(AktFenster.TextBox3.Text) Then
-                                g.DrawString(Mid(AktFenster.Label7.Text, 1, SL), New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                                g.DrawString(Mid(AktFenster.Label7.Text, 1, SL), New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                             Else
-                                g.DrawString(AktFenster.Label7.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                                g.DrawString(AktFenster.Label7.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                             End If
                             AktFenster.Label7.Text = ZeichenLöschen(AktFenster.Label7.Text, 1, SL)
                             SF = SF + SL
@@ -572,15 +572,15 @@ Public Class Hauptfenster
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                     KommaPos = InStr(FontVoll, ",")
                     If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                    FontBreite = fontHeight
-                    FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                    FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                    FontDruckGröße = fontHeight
+                    FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                    FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                     FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                     ' In replay mode Drucken is False, so headings and lines still move OT but
                     ' nothing is drawn.
-                    If Drucken Then g.DrawString(AktFenster.Label8.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                    If Drucken Then g.DrawString(AktFenster.Label8.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                     OT = OT + 7
                     For R As Integer = 1 To AktFenster.ListView1.Items.Count
                         AktFenster.Label7.Text = ""
@@ -603,13 +603,13 @@ Public Class Hauptfenster
                         FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                         KommaPos = InStr(FontVoll, ",")
                         If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                        FontBreite = fontHeight
-                        FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                        FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                        FontDruckGröße = fontHeight
+                        FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                        FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                         FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                         If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                         DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
-                        If Drucken Then g.DrawString(AktFenster.Label7.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                        If Drucken Then g.DrawString(AktFenster.Label7.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                         OT = OT + 5
                         If Drucken = False Then
                             ' While replaying, the first line whose text equals the remembered
@@ -661,13 +661,13 @@ Public Class Hauptfenster
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                     KommaPos = InStr(FontVoll, ",")
                     If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                    FontBreite = fontHeight
-                    FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                    FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                    FontDruckGröße = fontHeight
+                    FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                    FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                     FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
-                    If Drucken Then g.DrawString(AktFenster.Label8.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                    If Drucken Then g.DrawString(AktFenster.Label8.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                     OT = OT + 7
                     ' A replayed page starts at LetztSchritt. A fresh recipe starts at step 1.
                     For W As Integer = LetztSchritt To AktFenster.SchrittAnzahl
@@ -685,9 +685,9 @@ Public Class Hauptfenster
                         FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                         KommaPos = InStr(FontVoll, ",")
                         If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                        FontBreite = fontHeight
-                        FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                        FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                        FontDruckGröße = fontHeight
+                        FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                        FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                         FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                         If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                         Dim R, Gr, B As Byte
@@ -695,7 +695,7 @@ Public Class Hauptfenster
                         Gr = AktFenster.SchrittZahlen(W).ForeColor.G
                         B = AktFenster.SchrittZahlen(W).ForeColor.B
                         DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, R, Gr, B))
-                        If Drucken Then g.DrawString(AktFenster.Label6.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                        If Drucken Then g.DrawString(AktFenster.Label6.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                         ' Each step takes at least 17 mm from its number, even when its text fits
                         ' on one line.
                         VTop = OT + 17
@@ -714,9 +714,9 @@ Public Class Hauptfenster
                         FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                         KommaPos = InStr(FontVoll, ",")
                         If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                        FontBreite = fontHeight
-                        FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                        FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                        FontDruckGröße = fontHeight
+                        FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                        FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                         FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                         If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                         DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
@@ -730,10 +730,10 @@ Public Class Hauptfenster
                             If AktFenster.Label7.Left + AktFenster.Label7.Width > 800 Or Q = Len(AktFenster.Schritte(W).Text) Then
 
                                 If Q <> Len(AktFenster.Schritte(W).Text) Then
-                                    If Drucken Then g.DrawString(Mid(AktFenster.Label7.Text, 1, SL), New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                                    If Drucken Then g.DrawString(Mid(AktFenster.Label7.Text, 1, SL), New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                                     OT = OT + 5
                                 Else
-                                    If Drucken Then g.DrawString(AktFenster.Label7.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                                    If Drucken Then g.DrawString(AktFenster.Label7.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                                     ' The last line of a step moves down 9 mm instead of 5, which
                                     ' leaves a gap before the next step.
                                     OT = OT + 9
@@ -783,13 +783,13 @@ Public Class Hauptfenster
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                     KommaPos = InStr(FontVoll, ",")
                     If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                    FontBreite = fontHeight
-                    FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                    FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                    FontDruckGröße = fontHeight
+                    FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                    FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                     FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
-                    If Drucken Then g.DrawString(AktFenster.Label8.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                    If Drucken Then g.DrawString(AktFenster.Label8.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                     OT = OT + 7
 
                     ' Tipp:
@@ -806,9 +806,9 @@ Public Class Hauptfenster
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                     KommaPos = InStr(FontVoll, ",")
                     If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                    FontBreite = fontHeight
-                    FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                    FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                    FontDruckGröße = fontHeight
+                    FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                    FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                     FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
@@ -823,10 +823,10 @@ Public Class Hauptfenster
                         ' rules as the steps.
                         If AktFenster.Label7.Left + AktFenster.Label7.Width > 835 Or Q = Len(AktFenster.TextBox5.Text) Then
                             If Q <> Len(AktFenster.TextBox5.Text) Then
-                                If Drucken Then g.DrawString(Mid(AktFenster.Label7.Text, 1, SL), New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                                If Drucken Then g.DrawString(Mid(AktFenster.Label7.Text, 1, SL), New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                                 OT = OT + 5
                             Else
-                                If Drucken Then g.DrawString(AktFenster.Label7.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                                If Drucken Then g.DrawString(AktFenster.Label7.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                                 OT = OT + 9
 
                             End If
@@ -875,15 +875,15 @@ Public Class Hauptfenster
                 KommaPos = InStr(FontVoll, ",")
                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                 ' The plan heading is printed at twice Label1's height.
-                FontBreite = fontHeight * 2
-                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                FontDruckGröße = fontHeight * 2
+                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 P = "Speiseplan vom " & AktFenster.DateTimePicker1.Value & " " & AktFenster.Label1.Text
-                g.DrawString(P, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
-                OT = OT + FontBreite - 16
+                g.DrawString(P, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
+                OT = OT + FontDruckGröße - 16
                 VTop = OT
                 Dim Breit As Integer = 48
                 ' The height from below the heading down to 210 mm is split into eight equal rows:
@@ -916,16 +916,16 @@ Public Class Hauptfenster
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                 KommaPos = InStr(FontVoll, ",")
                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                FontBreite = fontHeight
-                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                FontDruckGröße = fontHeight
+                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 ' Subtracting half the label width, scaled by 2.54, centres the text on OL.
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2
                 OT = OT - fontHeight / 2.54 / 2 'GF
-                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                 OT = VTop + Hoch / 2 - 5 ' GF
                 OL = Breit * 1.5 ' GF
                 ' "Nahrungs"/"qualität" and "Dessert /"/"Kuchen" share one cell: the upper word is
@@ -943,15 +943,15 @@ Public Class Hauptfenster
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                 KommaPos = InStr(FontVoll, ",")
                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                FontBreite = fontHeight
-                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                FontDruckGröße = fontHeight
+                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2
                 OT = OT - fontHeight / 2.54 'GF
-                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                 OT = VTop + Hoch / 2 - 5 ' GF
                 OL = Breit * 1.5 ' GF
                 AktFenster.Label2.Text = "qualität"
@@ -967,14 +967,14 @@ Public Class Hauptfenster
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                 KommaPos = InStr(FontVoll, ",")
                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                FontBreite = fontHeight
-                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                FontDruckGröße = fontHeight
+                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
-                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                 OT = VTop + Hoch / 2 - 5 ' GF
                 OL = Breit * 2.5 ' GF
                 AktFenster.Label2.Text = "Frühstück"
@@ -990,15 +990,15 @@ Public Class Hauptfenster
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                 KommaPos = InStr(FontVoll, ",")
                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                FontBreite = fontHeight
-                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                FontDruckGröße = fontHeight
+                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
                 OT = OT - fontHeight / 2.54 / 2 'GF
-                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                 OT = VTop + Hoch / 2 - 5 ' GF
                 OL = Breit * 3.5 ' GF
                 AktFenster.Label2.Text = "Mittagessen"
@@ -1014,15 +1014,15 @@ Public Class Hauptfenster
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                 KommaPos = InStr(FontVoll, ",")
                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                FontBreite = fontHeight
-                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                FontDruckGröße = fontHeight
+                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
                 OT = OT - fontHeight / 2.54 / 2 'GF
-                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                 OT = VTop + Hoch / 2 - 5 ' GF
                 OL = Breit * 4.5 ' GF
                 AktFenster.Label2.Text = "Dessert /"
@@ -1038,15 +1038,15 @@ Public Class Hauptfenster
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                 KommaPos = InStr(FontVoll, ",")
                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                FontBreite = fontHeight
-                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                FontDruckGröße = fontHeight
+                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
                 OT = OT - fontHeight / 2.54 'GF
-                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                 OT = VTop + Hoch / 2 - 5 ' GF
                 OL = Breit * 4.5 ' GF
                 AktFenster.Label2.Text = "Kuchen"
@@ -1062,14 +1062,14 @@ Public Class Hauptfenster
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                 KommaPos = InStr(FontVoll, ",")
                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                FontBreite = fontHeight
-                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                FontDruckGröße = fontHeight
+                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
-                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                 OT = VTop + Hoch / 2 - 5 ' GF
                 OL = Breit * 5.5 ' GF
                 AktFenster.Label2.Text = "Abendessen"
@@ -1085,15 +1085,15 @@ Public Class Hauptfenster
                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                 KommaPos = InStr(FontVoll, ",")
                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                FontBreite = fontHeight
-                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                FontDruckGröße = fontHeight
+                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                 DruckFarbe = New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0, 0))
                 OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
                 OT = OT - fontHeight / 2.54 / 2 'GF
-                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                 Dim Datum As String
                 For Zeile As Integer = 1 To 7
                     OT = VTop + Hoch * (Zeile + 0.5) - 5 ' GF
@@ -1117,23 +1117,23 @@ Public Class Hauptfenster
                     FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                     KommaPos = InStr(FontVoll, ",")
                     If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                    FontBreite = fontHeight
-                    FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                    FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                    FontDruckGröße = fontHeight
+                    FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                    FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                     FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                     ' Day names and dates keep the colour they have on the form.
                     DruckFarbe = New SolidBrush(AktFenster.Datumsfelder(Zeile).ForeColor)
                     OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
                     OT = OT - fontHeight / 2.54 'GF
-                    g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                    g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                     'Datum:
                     OT = VTop + Hoch * (Zeile + 0.5) - 5 ' GF
                     OL = Breit / 2 ' GF
                     AktFenster.Label2.Text = Datum
                     OL = OL - AktFenster.Label2.Width / 2.54 / 2 'GF
                     OT = OT - fontHeight / 2.54 / 1.2 'GF
-                    g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                    g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                     'Bild:
                     OT = VTop + Hoch * Zeile + 1 - 5 ' GF
                     ' The Nahrung picture is a square of Hoch - 2 mm, centred in column 1 with 1
@@ -1198,9 +1198,9 @@ Public Class Hauptfenster
                                 FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                                 KommaPos = InStr(FontVoll, ",")
                                 If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                                FontBreite = fontHeight
-                                FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                                FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                                FontDruckGröße = fontHeight
+                                FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                                FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                                 FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                                 If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
                                 DruckFarbe = New SolidBrush(AktFenster.Speise(Q).ForeColor)
@@ -1209,7 +1209,7 @@ Public Class Hauptfenster
                                 ' (centre 48 × 3.5 = 168 mm) on the second day.
                                 OL = Breit * (((Q - 1) Mod 4) + 2.5) - AktFenster.Label3.Width / 2.54 / 2 - 3 'GF
                                 OT = VTop + Hoch * (Int((Q - 1) / 4) + 1) + Hoch / 4 * (R - 1) + 1 - 5  'GF
-                                g.DrawString(AktFenster.Label3.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
+                                g.DrawString(AktFenster.Label3.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
                             Next R
                         End If
                     End If
@@ -1239,15 +1239,15 @@ Public Class Hauptfenster
                     KommaPos = InStr(FontVoll, ",")
                     If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
                     ' Font size here is the label height divided by 2.54.
-                    FontBreite = fontHeight / 2.54
-                    FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                    FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                    FontDruckGröße = fontHeight / 2.54
+                    FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                    FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                     FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                     If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
 
                     DruckFarbe = New SolidBrush(System.Drawing.Color.Blue)
-                    g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
-                    OT = OT + FontBreite / 2
+                    g.DrawString(AktFenster.Label2.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
+                    OT = OT + FontDruckGröße / 2
                     ' Past 287 mm the list continues at the top of the next column to the right.
                     ' No second page is requested.
                     If OT > 287 Then
@@ -1272,15 +1272,15 @@ Public Class Hauptfenster
                         FontVoll = Mid(FontTeil, FontGröße + 5, FontGrößeEnde - FontGröße - 7)
                         KommaPos = InStr(FontVoll, ",")
                         If KommaPos <> 0 Then Mid(FontVoll, KommaPos, 1) = "."
-                        FontBreite = fontHeight / 2.54
-                        FontWert = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
-                        FontHöhe = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
+                        FontDruckGröße = fontHeight / 2.54
+                        FontEinheit = Val(Mid(FontTeil, FontGrößeEnde + 6, FontArt - FontGrößeEnde - 8))
+                        FontZeichensatz = Val(Mid(FontTeil, FontArt + 11, FontArtEnde - FontArt - 13))
                         FontArtÜbergabe = Mid(FontTeil, FontArtEnde + 16, Ganz - FontArtEnde - 16)
                         If FontArtÜbergabe = "False" Then FontArt = False Else FontArt = True
 
                         DruckFarbe = New SolidBrush(System.Drawing.Color.Black)
-                        g.DrawString(AktFenster.Label4.Text, New Font(FontÜbergabe, FontBreite, FontStyle.Regular, FontWert, FontHöhe, FontArt), DruckFarbe, New Point(OL, OT))
-                        OT = OT + FontBreite / 2
+                        g.DrawString(AktFenster.Label4.Text, New Font(FontÜbergabe, FontDruckGröße, FontStyle.Regular, FontEinheit, FontZeichensatz, FontArt), DruckFarbe, New Point(OL, OT))
+                        OT = OT + FontDruckGröße / 2
                         If OT > 287 Then
                             OT = 10
                             Versatz = Versatz + 1 ' LinksVersätzen
