@@ -208,9 +208,9 @@ Public Class Hauptfenster
         Dim OberbegriffN As String
         Dim ZutatMax As Integer
         Dim Zutat As Integer
-        Dim Name As Integer
+        Dim ZutatenZahl As Integer
         Dim Z As Integer
-        Dim SR As String
+        Dim Begriff As String
 
         ' FormatDialog Anzeigen:
         FormatDialog.Text = "Projekt Öffnen"
@@ -267,8 +267,8 @@ Public Class Hauptfenster
                 ' Val gives 0 for a missing or non-numeric value. NumericUpDown.Value rejects
                 ' values outside the control's Minimum and Maximum.
                 NeuFenster.NumericUpDown2.Value = Val(Ini.WertLesen("Rezept", "Portionen", "", 1024))
-                Name = Val(Ini.WertLesen("Rezept", "Zutaten", "", 1024))
-                For Z = 1 To Name
+                ZutatenZahl = Val(Ini.WertLesen("Rezept", "Zutaten", "", 1024))
+                For Z = 1 To ZutatenZahl
                     ' The recipe file is restored at the start of each pass, because the previous
                     ' pass left Pfad on speiseplaner.ini.
                     Ini.Pfad = OpenFileDialog1.FileName
@@ -289,8 +289,8 @@ Public Class Hauptfenster
                         OberbegriffN = Ini.WertLesen("Zutaten", "Zutat" & Oberbegriff, "", 1024)
                         ZutatMax = Val(Ini.WertLesen(OberbegriffN, "Max", "", 1024))
                         For Zutat = 1 To ZutatMax
-                            SR = Ini.WertLesen(OberbegriffN, "Begriff" & Zutat, "", 1024)
-                            If SR = NameZ Then
+                            Begriff = Ini.WertLesen(OberbegriffN, "Begriff" & Zutat, "", 1024)
+                            If Begriff = NameZ Then
                                 NeuFenster.ListView1.Items(Z - 1).SubItems(4).ForeColor = Color.Blue
                             End If
                         Next Zutat
