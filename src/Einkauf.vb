@@ -236,19 +236,19 @@ Public Class Einkauf
         Dim Eintrag As String
         Dim ZutatMaxMaß As Integer
         Dim KommaPos As Integer
-        Dim Zahl1 As Single
-        Dim ZutatMaß As Integer
+        Dim Menge As Single
+        Dim GefaktorteMenge As Integer
         Dim ZutatMaß2 As String
         Dim ZutatMaxZutaten As Integer
-        Dim Zahl2 As String
+        Dim ZutatName As String
         Dim ZutatKategorie As String
         Dim Gefunden As Boolean
         Dim KnotenNummer As Integer
-        Dim ZutatenZahl As Integer
-        Dim A As Integer
-        Dim Zutaten As String
-        Dim Anz2 As Integer
-        Dim Zahl3 As Single
+        Dim KnotenPos As Integer
+        Dim LeerzeichenPos As Integer
+        Dim Begriff As String
+        Dim ZutatBegriffe As Integer
+        Dim ZutatAnzahl As Single
         Dim Gefunden2 As Boolean
         Dim Gefunden3 As Boolean
         ' The Decimal is turned into text with the current culture, which may give a comma, so it
@@ -260,7 +260,7 @@ Public Class Einkauf
         If KommaPos <> 0 Then
             Mid(Anz, KommaPos, 1) = "."
         End If
-        Zahl1 = CSng(Val(Anz))
+        Menge = CSng(Val(Anz))
         ' Manual entries use the same unit table as the import, so 1 EL is stored in grams when EL
         ' is listed there.
         If Maß <> "" Then
@@ -269,9 +269,9 @@ Public Class Einkauf
             For Y = 1 To ZutatMaxMaß
                 ZutatMaß2 = Ini.WertLesen("Maß" & CStr(Y), "Maß", "", 1024)
                 If ZutatMaß2 = Maß Then
-                    ZutatMaß = CInt(Val(Ini.WertLesen("Maß" & CStr(Y), "Gewicht", "", 1024)))
+                    GefaktorteMenge = CInt(Val(Ini.WertLesen("Maß" & CStr(Y), "Gewicht", "", 1024)))
                     Maß = "g"
-                    Zahl1 = Zahl1 * ZutatMaß
+                    Menge = Menge * GefaktorteMenge
                     Exit For
                 End If
             Next
@@ -284,13 +284,13 @@ Public Class Einkauf
             ' Same synonym and category lookup as the import, so hand-made entries merge with
             ' imported ones of the same name.
             For X = 1 To ZutatMaxZutaten
-                Zahl2 = Ini.WertLesen("Zutaten", "Zutat" & CStr(X), "", 1024)
-                Anz2 = CInt(Val(Ini.WertLesen(Zahl2, "Max", "", 1024)))
-                For B = 1 To Anz2
-                    Zutaten = Ini.WertLesen(Zahl2, "Begriff" & CStr(B), "", 1024)
-                    If Zutaten = Zutat Then
-                        Zutat = Zahl2
-                        ZutatKategorie = Ini.WertLesen(Zahl2, "Kategorie", "", 1024)
+                ZutatName = Ini.WertLesen("Zutaten", "Zutat" & CStr(X), "", 1024)
+                ZutatBegriffe = CInt(Val(Ini.WertLesen(ZutatName, "Max", "", 1024)))
+                For B = 1 To ZutatBegriffe
+                    Begriff = Ini.WertLesen(ZutatName, "Begriff" & CStr(B), "", 1024)
+                    If Begriff = Zutat Then
+                        Zutat = ZutatName
+                        ZutatKategorie = Ini.WertLesen(ZutatName, "Kategorie", "", 1024)
                         Gefunden2 = False
                         Gefunden = True
                         For Z = 1 To TreeView1.Nodes.Count
@@ -307,22 +307,22 @@ Public Class Einkauf
                         For Y = 1 To TreeView1.Nodes.Count
                             If TreeView1.Nodes(Y - 1).Text = ZutatKategorie Then
                                 For K = 1 To TreeView1.Nodes(Y - 1).Nodes.Count
-                                    ZutatenZahl = InStr(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text, Zutat)
-                                    If ZutatenZahl <> 0 Then
-                                        If ZutatenZahl + Len(Zutat) - 1 = Len(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text) Then
+                                    KnotenPos = InStr(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text, Zutat)
+                                    If KnotenPos <> 0 Then
+                                        If KnotenPos + Len(Zutat) - 1 = Len(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text) Then
                                             Gefunden3 = True
-                                            A = InStr(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text, " ")
-                                            If A <> 0 Then
-                                                Anz = Mid(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text, 1, A - 1)
+                                            LeerzeichenPos = InStr(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text, " ")
+                                            If LeerzeichenPos <> 0 Then
+                                                Anz = Mid(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text, 1, LeerzeichenPos - 1)
                                                 If ZahlWert(Anz) = True Then
                                                     KommaPos = InStr(Anz, ",")
                                                     If KommaPos <> 0 Then
                                                         Mid(Anz, KommaPos, 1) = "."
                                                     End If
-                                                    Zahl3 = CSng(Val(Anz))
-                                                    Zahl1 = Zahl1 + Zahl3
-                                                    TreeView1.Nodes(Y - 1).Nodes(K - 1).Text = ZeichenLöschen(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text, 1, A - 1)
-                                                    TreeView1.Nodes(Y - 1).Nodes(K - 1).Text = CStr(Zahl1) & TreeView1.Nodes(Y - 1).Nodes(K - 1).Text
+                                                    ZutatAnzahl = CSng(Val(Anz))
+                                                    Menge = Menge + ZutatAnzahl
+                                                    TreeView1.Nodes(Y - 1).Nodes(K - 1).Text = ZeichenLöschen(TreeView1.Nodes(Y - 1).Nodes(K - 1).Text, 1, LeerzeichenPos - 1)
+                                                    TreeView1.Nodes(Y - 1).Nodes(K - 1).Text = CStr(Menge) & TreeView1.Nodes(Y - 1).Nodes(K - 1).Text
                                                 End If
                                             End If
                                             Exit For
@@ -336,10 +336,10 @@ Public Class Einkauf
 
                         Next Y
                         If Gefunden3 = False Then
-                            If Zahl1 = 0 Then
+                            If Menge = 0 Then
                                 Eintrag = Maß & " " & Zutat
                             Else
-                                Eintrag = CStr(Zahl1) & " " & Maß & " " & Zutat
+                                Eintrag = CStr(Menge) & " " & Maß & " " & Zutat
                             End If
                             TreeView1.Nodes(KnotenNummer).Nodes.Add(Eintrag)
                         End If
@@ -364,10 +364,10 @@ Public Class Einkauf
                     TreeView1.Nodes.Add("Sonstiges")
                     KnotenNummer = TreeView1.Nodes.Count - 1
                 End If
-                If Zahl1 = 0 Then
+                If Menge = 0 Then
                     Eintrag = Maß & " " & Zutat
                 Else
-                    Eintrag = CStr(Zahl1) & " " & Maß & " " & Zutat
+                    Eintrag = CStr(Menge) & " " & Maß & " " & Zutat
                 End If
                 TreeView1.Nodes(KnotenNummer).Nodes.Add(Eintrag)
             End If
