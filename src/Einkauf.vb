@@ -22,7 +22,7 @@ Public Class Einkauf
         Dim ZutatMässe As Integer
         Dim Maß As String
         Dim GefaktorteMenge As Integer
-        Dim ZutatKat As Integer
+        Dim ZutatMaxZutaten As Integer
         Dim ZutatBegriffe As Integer
         Dim Begriff As String
         Dim NeuerEinkaufsposten As String
@@ -33,7 +33,7 @@ Public Class Einkauf
         Dim LeerzeichenPos As Integer
         Dim KnotenPos As Integer
         Dim KommaPos As Integer
-        Dim GefundenEinheit As Boolean
+        Dim GefundenZutat As Boolean
         OpenFileDialog1.Filter = "Speisepläne|*.spl"
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.InitialDirectory = My.Application.Info.DirectoryPath & "\speisepläne"
@@ -93,13 +93,13 @@ Public Class Einkauf
                                 If Zutat <> "" Then
                                     NeuerEinkaufsposten = ""
                                     Ini.Pfad = My.Application.Info.DirectoryPath & "\data\speiseplaner.ini"
-                                    ZutatKat = CInt(Val(Ini.WertLesen("Zutaten", "Max", "", 1024)))
-                                    GefundenEinheit = False
+                                    ZutatMaxZutaten = CInt(Val(Ini.WertLesen("Zutaten", "Max", "", 1024)))
+                                    GefundenZutat = False
                                     ' Each name in section Zutaten is itself a section listing
                                     ' synonyms (Begriff1..Max) and a Kategorie. The first synonym
                                     ' equal to the recipe's text wins, and the item is then listed
                                     ' under the section name.
-                                    For M = 1 To ZutatKat
+                                    For M = 1 To ZutatMaxZutaten
                                         ZutatName = Ini.WertLesen("Zutaten", "Zutat" & CStr(M), "", 1024)
                                         ZutatBegriffe = CInt(Val(Ini.WertLesen(ZutatName, "Max", "", 1024)))
                                         For N = 1 To ZutatBegriffe
@@ -108,7 +108,7 @@ Public Class Einkauf
                                                 Zutat = ZutatName
                                                 ZutatKategorie = Ini.WertLesen(ZutatName, "Kategorie", "", 1024)
                                                 Gefunden = False
-                                                GefundenEinheit = True
+                                                GefundenZutat = True
                                                 ' If several top-level nodes have this text, the
                                                 ' last one is used; if none does, a new category
                                                 ' node is appended.
@@ -179,17 +179,17 @@ Public Class Einkauf
                                                     TreeView1.Nodes(KnotenNummer).Nodes.Add(NeuerEinkaufsposten)
                                                 End If
                                             End If
-                                            If GefundenEinheit = True Then
+                                            If GefundenZutat = True Then
                                                 Exit For
                                             End If
                                         Next N
-                                        If GefundenEinheit = True Then
+                                        If GefundenZutat = True Then
                                             Exit For
                                         End If
                                     Next M
                                     ' An ingredient that matches no synonym keeps its own name and
                                     ' goes under "Sonstiges", which is created on first use.
-                                    If GefundenEinheit = False Then
+                                    If GefundenZutat = False Then
                                         Gefunden = False
                                         For R = 1 To TreeView1.Nodes.Count
                                             If TreeView1.Nodes(R - 1).Text = "Sonstiges" Then
