@@ -60,7 +60,7 @@ Public Class Speiseplan
     End Sub
 
     Private Sub Speiseplan_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Das Hauptfenster trägt ein geöffnetes Speiseplan erst nach Show ein; danach zählen Änderungen.
+        ' Das Hauptfenster trägt einen geöffneten Speiseplan erst nach Show ein; danach zählen Änderungen.
         BeginInvoke(New MethodInvoker(AddressOf Verlauf.Starten))
     End Sub
 
